@@ -2,7 +2,7 @@ Imports System.Security.Cryptography
 Imports System.Text
 
 Public Class Commons
-    Const TOMMOURL_DEV As String = "https://dev.participant-portal.example/"
+    Friend Const TOMMOURL_DEV As String = "https://dev.participant-portal.example/"
     Const SETUSERPAGEURL = "app/pc/user_info.php"
     Const FINISHPAGEURL = "app/pc/finish.php"
     Const FINISHLINKPAGEURL = "app/pc/finish_link.php"
