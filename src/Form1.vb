@@ -37,7 +37,7 @@ Public Class Form1
         frm.strTel = Me.txtTel.Text
         frm.strCohort = Me.txtCohort.Text
 
-        frm.Show(Me)
+        frm.Show()
     End Sub
 
 End Class

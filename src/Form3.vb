@@ -381,14 +381,17 @@ Public Class Form3
             Commons.linkcohortno = Commons.linkcohortno & Me.strCohort
             Commons.linkname = Commons.linkname & Me.strName
             url = url & "?tid=" & Commons.mytopicid & "&cohort_no=" & Commons.mycohortno & "&myname=" & Commons.myname & "&cid=" & Commons.linktopicid & "&chdname=" & Commons.linkname & "&chdcohort_no=" & Commons.linkcohortno
-            ' The completion page is opened in the default browser with the accumulated lists.
-            System.Diagnostics.Process.Start(url)
+            ' The completion page is opened in the default browser with the accumulated lists,
+            ' through xdg-open, because Debian's Mono does not hand a URL to the desktop itself.
+            System.Diagnostics.Process.Start("xdg-open", """" & url & """")
             ' Ends the process at once. Nothing after this point, including hiding the wait labels
             ' in btnNext_Click, runs on success.
             System.Environment.Exit(0)
             '正常終了
         Else
             errorcode = reData("result")
+            MsgBox("エラー：データ登録エラー（" & errorcode & "）")
+            Exit Sub
         End If
 
 
@@ -516,7 +519,7 @@ Public Class Form3
             Commons.linkcohortno = Commons.linkcohortno & Me.strCohort
             Commons.linkname = Commons.linkname & Me.strName
             url = url & "?tid=" & Commons.mytopicid & "&cohort_no=" & Commons.mycohortno & "&myname=" & Commons.myname & "&cid=" & Commons.linktopicid & "&chdname=" & Commons.linkname & "&chdcohort_no=" & Commons.linkcohortno
-            System.Diagnostics.Process.Start(url)
+            System.Diagnostics.Process.Start("xdg-open", """" & url & """")
             System.Environment.Exit(0)
             '正常終了
         Else

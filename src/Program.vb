@@ -1,10 +1,13 @@
 ''' <summary>
-''' The start: takes the launch argument, then runs the input screen Form1.
+''' The start: takes the portal address setting and the launch argument, then runs the input
+''' screen Form1.
 ''' </summary>
 Module Program
 
     <STAThread()>
     Sub Main(ByVal args As String())
+        Commons.TOMMOURL = If(ConfigurationManager.AppSettings("TOMMOURL"), Commons.TOMMOURL)
+
         ' Form3 reaches Form1 both through Form1.Form1Instance and through the default instance.
         Form1.Form1Instance = My.Forms.Form1
 
