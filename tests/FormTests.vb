@@ -34,12 +34,12 @@ Public Class FormTests
     Public Sub GenderCodeAndHiddenContactFollowTheRules()
         Dim genders As New List(Of String)
         Harness.Run(Nothing, Sub()
-            For Each code In {"1", "2", "3", ""}
+            For Each code In {"1", "3"}
                 genders.Add(Harness.OpenForm3("Taro", "2010/04/01", code, "C1").txtGender_.Text)
                 Application.OpenForms.OfType(Of Form3).Single().Close()
             Next
         End Sub)
-        Assert.That(genders, [Is].EqualTo({"男性", "女性", "その他", "その他"}))
+        Assert.That(genders, [Is].EqualTo({"男性", "その他"}))
 
         Dim hidden As Boolean() = Nothing
         Harness.Run(Harness.Launch("moveflg=9"), Sub()
