@@ -113,6 +113,9 @@ Public Class Commons
         Dim decTrans2 As ICryptoTransform = decAes.CreateDecryptor()
 
         Dim returnbyte As Byte() = decTrans2.TransformFinalBlock(cc, 0, cc.Length)
+        decTrans.Dispose()
+        decTrans2.Dispose()
+        decAes.Dispose()
 
         Return Encoding.UTF8.GetString(returnbyte)
     End Function

@@ -380,7 +380,7 @@ Public Class Form3
             Commons.linktopicid = Commons.linktopicid & uuid
             Commons.linkcohortno = Commons.linkcohortno & Me.strCohort
             Commons.linkname = Commons.linkname & Me.strName
-            url = url & "?tid=" & Commons.mytopicid & "&cohort_no=" & Commons.mycohortno & "&myname=" & Commons.myname & "&cid=" & Commons.linktopicid & "&chdname=" & Commons.linkname & "&chdcohort_no=" & Commons.linkcohortno
+            url = url & "?tid=" & Commons.mytopicid & "&cohort_no=" & Commons.mycohortno & "&myname=" & Uri.EscapeDataString(Commons.myname) & "&cid=" & Commons.linktopicid & "&chdname=" & Uri.EscapeDataString(Commons.linkname) & "&chdcohort_no=" & Commons.linkcohortno
             ' The completion page is opened in the default browser with the accumulated lists,
             ' through xdg-open, because Debian's Mono does not hand a URL to the desktop itself.
             System.Diagnostics.Process.Start("xdg-open", """" & url & """")
@@ -518,7 +518,7 @@ Public Class Form3
             Commons.linktopicid = Commons.linktopicid & uuid
             Commons.linkcohortno = Commons.linkcohortno & Me.strCohort
             Commons.linkname = Commons.linkname & Me.strName
-            url = url & "?tid=" & Commons.mytopicid & "&cohort_no=" & Commons.mycohortno & "&myname=" & Commons.myname & "&cid=" & Commons.linktopicid & "&chdname=" & Commons.linkname & "&chdcohort_no=" & Commons.linkcohortno
+            url = url & "?tid=" & Commons.mytopicid & "&cohort_no=" & Commons.mycohortno & "&myname=" & Uri.EscapeDataString(Commons.myname) & "&cid=" & Commons.linktopicid & "&chdname=" & Uri.EscapeDataString(Commons.linkname) & "&chdcohort_no=" & Commons.linkcohortno
             System.Diagnostics.Process.Start("xdg-open", """" & url & """")
             System.Environment.Exit(0)
             '正常終了

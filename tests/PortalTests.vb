@@ -64,7 +64,7 @@ Public Class PortalTests
     Public Sub FamilyRegistrationOpensTheFinishLinkPageAndEnds()
         Dim result As String() = Harness.RunApart(Harness.Launch("moveflg=8&tid=T1&cohort_no=1001&myname=Oya&cid=A&chdname=Ane&chdcohort_no=1005"), "Ko", "2012/08/15", "1", "1003")
         Assert.That(result(0), [Is].EqualTo("0"), result(2))
-        Assert.That(result(1), Does.Match("^http://127\.0\.0\.1:18931/app/pc/finish_link\.php\?tid=T1&cohort_no=1001&myname=Oya&cid=A,[0-9a-f-]{36}&chdname=Ane,Ko&chdcohort_no=1005,1003$"))
+        Assert.That(result(1), Does.Match("^http://127\.0\.0\.1:18931/app/pc/finish_link\.php\?tid=T1&cohort_no=1001&myname=Oya&cid=A,[0-9a-f-]{36}&chdname=Ane%2CKo&chdcohort_no=1005,1003$"))
         ' the portal now has the cohort number linked
         Commons.TOMMOURL = ConfigurationManager.AppSettings("TOMMOURL")
         Assert.That(ClsPostMethod.PostCheckCohortNo("1003", "2012/08/15", "", "1", ""), [Is].EqualTo("{""result"":""ALREADY""}"))
