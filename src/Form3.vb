@@ -232,12 +232,12 @@ Public Class Form3
     End Sub
 
     ''' <summary>
-    ''' Form1_Closing
+    ''' Form3_Closing
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub Form3_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
     End Sub
 
     ''' <summary>
