@@ -102,19 +102,15 @@ Public Class Commons
         decAes.Mode = CipherMode.CBC
         decAes.Padding = PaddingMode.PKCS7
 
-        Dim ch As Integer = 0
         Dim cc(encadata.Length / 2 - 1) As Byte
-        For ch = 0 To encadata.Length / 2 - 1
+        For ch As Integer = 0 To encadata.Length / 2 - 1
             cc(ch) = Convert.ToByte(encadata.Substring(ch * 2, 2), 16)
         Next
 
-        Dim str2 As Byte() = Encoding.UTF8.GetBytes(encadata)
         Dim decTrans As ICryptoTransform = decAes.CreateDecryptor()
-        Dim decTrans2 As ICryptoTransform = decAes.CreateDecryptor()
 
-        Dim returnbyte As Byte() = decTrans2.TransformFinalBlock(cc, 0, cc.Length)
+        Dim returnbyte As Byte() = decTrans.TransformFinalBlock(cc, 0, cc.Length)
         decTrans.Dispose()
-        decTrans2.Dispose()
         decAes.Dispose()
 
         Return Encoding.UTF8.GetString(returnbyte)

@@ -260,10 +260,8 @@ Public Class Form3
         ' Step order: register → topic link → cohort link → parent link. Later steps need uuid and
         ' hash from the first. A failure stops the chain without undoing the steps already done on
         ' the server.
-        Dim bbCert As Byte() = Commons.bbCert
         Dim uuid As String
         Dim hash As String
-        Dim tmpName As String = Me.strKana
         Dim tmpLimitNum As String = "10"       'ランキング表示上限数
         Dim tmpRankThreshold As String = "100" 'Tier1コンテンツ表示閾値
         Dim reData As Hashtable
@@ -273,7 +271,7 @@ Public Class Form3
         Dim errStr As String = ""
 
         'APIアクセス
-        recvJsonStr = ClsPostMethod.PostUserRegistID(Me.strName, Me.strBirth, Me.strGender, Me.strAddress, tmpLimitNum, tmpRankThreshold, bbCert, errStr)
+        recvJsonStr = ClsPostMethod.PostUserRegistID(Me.strName, Me.strBirth, Me.strGender, Me.strAddress, tmpLimitNum, tmpRankThreshold, Commons.bbCert, errStr)
 
         reData = New Hashtable
         recvJsonStr = recvJsonStr.Trim(New Char() {"{"c, "}"c})
@@ -404,10 +402,8 @@ Public Class Form3
     Private Sub registServiceSign()
 
         ' Same flow as registServiceUser except that the first call is PostSignRegistID.
-        Dim bbCert As Byte() = Commons.bbCert
         Dim uuid As String
         Dim hash As String
-        Dim tmpName As String = Me.strKana
         Dim tmpLimitNum As String = "10"       'ランキング表示上限数
         Dim tmpRankThreshold As String = "100" 'Tier1コンテンツ表示閾値
         Dim reData As Hashtable
@@ -417,7 +413,7 @@ Public Class Form3
         Dim errStr As String = ""
 
         'APIアクセス
-        recvJsonStr = ClsPostMethod.PostSignRegistID(Me.strName, Me.strBirth, Me.strGender, Me.strAddress, tmpLimitNum, tmpRankThreshold, bbCert, errStr)
+        recvJsonStr = ClsPostMethod.PostSignRegistID(Me.strName, Me.strBirth, Me.strGender, Me.strAddress, tmpLimitNum, tmpRankThreshold, Commons.bbCert, errStr)
 
         reData = New Hashtable
         recvJsonStr = recvJsonStr.Trim(New Char() {"{"c, "}"c})
