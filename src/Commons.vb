@@ -93,7 +93,7 @@ Public Class Commons
         End Set
     End Property
 
-    Public Shared Function decrypt(encadata As String, key As String, iv As String)
+    Public Shared Function decrypt(encdata As String, key As String, iv As String)
         Dim decAes = New AesCryptoServiceProvider()
         decAes.BlockSize = 128
         decAes.KeySize = 128
@@ -102,14 +102,14 @@ Public Class Commons
         decAes.Mode = CipherMode.CBC
         decAes.Padding = PaddingMode.PKCS7
 
-        Dim cc(encadata.Length / 2 - 1) As Byte
-        For ch As Integer = 0 To encadata.Length / 2 - 1
-            cc(ch) = Convert.ToByte(encadata.Substring(ch * 2, 2), 16)
+        Dim encbytes(encdata.Length / 2 - 1) As Byte
+        For ch As Integer = 0 To encdata.Length / 2 - 1
+            encbytes(ch) = Convert.ToByte(encdata.Substring(ch * 2, 2), 16)
         Next
 
         Dim decTrans As ICryptoTransform = decAes.CreateDecryptor()
 
-        Dim returnbyte As Byte() = decTrans.TransformFinalBlock(cc, 0, cc.Length)
+        Dim returnbyte As Byte() = decTrans.TransformFinalBlock(encbytes, 0, encbytes.Length)
         decTrans.Dispose()
         decAes.Dispose()
 
