@@ -82,10 +82,10 @@ Public Class Form3
         Dim rmsg As String
 
         '生年月日を取得する(返却する内容と形式だけ編集する)
-        Dim birth As String = Me.txtBirth_.Text.ToString()
+        Dim birth As String = Me.txtBirth_.Text
         ' Both values come from the read-only boxes, so they are exactly what the caller passed
         ' in.
-        Dim cohortno As String = Me.txtCohortno_.Text.ToString()
+        Dim cohortno As String = Me.txtCohortno_.Text
 
         'コホート番号チェック
         Dim recvJsonStr As String = ""
@@ -135,8 +135,7 @@ Public Class Form3
                     ' The 5th and later mismatches show the longer message. failcount is never
                     ' reset here.
                     If (failcount >= 5) Then
-                        Dim tmpstr As String = ""
-                        tmpstr = "生年月日と追加コホート番号の組み合わせが確認できませんでした。" & vbCrLf
+                        Dim tmpstr As String = "生年月日と追加コホート番号の組み合わせが確認できませんでした。" & vbCrLf
                         tmpstr += "大変お手数ですが管理者（RenlaTo）へお問い合わせください" & vbCrLf & vbCrLf
                         tmpstr += "■ToMMoお問い合わせ窓口" & vbCrLf
                         tmpstr += "（TEL）000-000-0000" & vbCrLf
@@ -161,11 +160,9 @@ Public Class Form3
             End Select
             Exit Sub
         Else
-            Dim tmpstr As String
             ' Unknown result text is shown to the user as it stands. A missing key shows an empty
             ' box.
-            tmpstr = reData("result")
-            MsgBox(tmpstr)
+            MsgBox(reData("result"))
             Exit Sub
         End If
 
@@ -208,14 +205,14 @@ Public Class Form3
         Else
             ' Ordinary registration or edit: copy the confirmed values back to Form1 instead of
             ' calling the server again.
-            Form1.Form1Instance.txtName.Text = Me.txtName_.Text.ToString
-            Form1.Form1Instance.txtKana.Text = Me.txtKana_.Text.ToString
-            Form1.Form1Instance.txtBirth.Text = Me.txtBirth_.Text.ToString
+            Form1.Form1Instance.txtName.Text = Me.txtName_.Text
+            Form1.Form1Instance.txtKana.Text = Me.txtKana_.Text
+            Form1.Form1Instance.txtBirth.Text = Me.txtBirth_.Text
             Form1.Form1Instance.txtGender.Text = Me.strGender  '表示文言に変換済みのものを再度変換してしまうため acquireGender()は呼ばない
-            Form1.Form1Instance.txtEmail.Text = Me.txtEmail_.Text.ToString
-            Form1.Form1Instance.txtTel.Text = Me.txtTel_.Text.ToString
-            Form1.Form1Instance.txtCohort.Text = Me.txtCohortno_.Text.ToString
-            Form1.Form1Instance.txtAdress.Text = Me.txtAddress_.Text.ToString
+            Form1.Form1Instance.txtEmail.Text = Me.txtEmail_.Text
+            Form1.Form1Instance.txtTel.Text = Me.txtTel_.Text
+            Form1.Form1Instance.txtCohort.Text = Me.txtCohortno_.Text
+            Form1.Form1Instance.txtAdress.Text = Me.txtAddress_.Text
 
             ' authflg 5 or 6 is set only for moveflg 1 or 2. Other values leave authflg unchanged.
             If (Form1.Form1Instance.moveflg = 1) Then
