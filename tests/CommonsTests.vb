@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 9 and 10: the page URLs and the launch argument's decryption.
+''' The page URLs and the launch argument's decryption.
 ''' </summary>
 <TestFixture>
 Public Class CommonsTests

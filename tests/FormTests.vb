@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1 to 3: the start, the confirm screen and 修正する, run as the program joins them.
+''' The start, the confirm screen and 修正する, run as the program joins them.
 ''' </summary>
 <TestFixture>
 Public Class FormTests

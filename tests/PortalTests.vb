@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 4 to 8: Form3 through ClsPostMethod against the portal stand-in, and the answers that
+''' Form3 through ClsPostMethod against the portal stand-in, and the answers that
 ''' the stand-in never gives served by the test itself.
 ''' </summary>
 <TestFixture>
